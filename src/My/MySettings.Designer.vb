@@ -43,4 +43,13 @@ Namespace My
             End Get
         End Property
     End Class
+
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _
+    Friend Module MySettingsProperty
+        Friend ReadOnly Property Settings() As Global.txtScreenShooter.My.MySettings
+            Get
+                Return Global.txtScreenShooter.My.MySettings.Default
+            End Get
+        End Property
+    End Module
 End Namespace
