@@ -594,7 +594,7 @@ L0:
         convTimeDate = "_" & myYear & "." & myMonth & "." & myDay & "_" & myHour & "." & myMinute & "." & mySecond
 
         ' The bitmap is saved in the same folder the raw file was read from.
-        PictureBox1.Image.Save(targetPath & "\screenshot" & convTimeDate & ".bmp", Imaging.ImageFormat.Bmp)
+        PictureBox1.Image.Save(IO.Path.Combine(targetPath, "screenshot" & convTimeDate & ".bmp"), Imaging.ImageFormat.Bmp)
 
         convertPicture = "convertPicture OK"
         ToolStripStatusLabel1.Text = Item(11) & "...\screenshot" & convTimeDate & ".bmp"
