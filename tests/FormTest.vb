@@ -31,12 +31,11 @@ Public MustInherit Class FormTest
         IO.File.WriteAllLines(DataFile("Devices"), {"txtScreenShooter file, don't change by hand", "file format version 1"}.Concat(devices))
     End Sub
 
-    Protected Function OpenForm() As frmMain
+    Protected Sub OpenForm()
         Form = New frmMain()
         Form.Show()
         Application.DoEvents()
-        Return Form
-    End Function
+    End Sub
 
     Public Overridable Sub Dispose() Implements IDisposable.Dispose
         If Form IsNot Nothing AndAlso Not Form.IsDisposed Then Form.Close()
