@@ -5,6 +5,7 @@ Public Class frmMain
     Private Shared sftp(1) As Sftp
     Private ShowCopyrightWindow As Boolean
     Private ShowParameterWindow As Boolean
+    Private NoLoginText As String
 
 #Region "Formular Aktionen"
 
@@ -45,10 +46,9 @@ Public Class frmMain
         ShowCopyrightWindow = False
 
         'define the window size
-        Me.Width = Val(APP_WINDOW_WIDTH)
         ' Setting the size raises Resize, which writes the new size back into APP_WINDOW_WIDTH and
-        ' APP_WINDOW_HEIGHT.
-        Me.Height = Val(APP_WINDOW_HEIGHT)
+        ' APP_WINDOW_HEIGHT, so both are read before either is set.
+        Me.Size = New Size(Val(APP_WINDOW_WIDTH), Val(APP_WINDOW_HEIGHT))
 
         'set the window to the center of the screen
         Me.CenterToScreen()
@@ -225,7 +225,7 @@ Public Class frmMain
 
                     ' The Ping timeout is given in milliseconds, so a device counts as reachable
                     ' only if it answers within 1 ms.
-                    If My.Computer.Network.Ping(x, 1) Then
+                    If pingDevice(x) Then
                         cboDevices.Items.Add(x)
 
                         'choose the first device as default
@@ -250,6 +250,16 @@ Public Class frmMain
         'set curser to Default
         Me.Cursor = Cursors.Default
     End Sub
+
+    ''' <summary>
+    ''' A ping that throws, for a name that can't be resolved or with no network, counts as no
+    ''' answer, so the search goes on with the next line of devices.par.
+    ''' </summary>
+    Private Function pingDevice(ByVal ComputerIP As String) As Boolean
+        On Error Resume Next
+        pingDevice = False
+        pingDevice = My.Computer.Network.Ping(ComputerIP, 1)
+    End Function
 
     Private Sub cmdSearchNewDevice_Click(sender As System.Object, e As System.EventArgs) Handles cmdSearchNewDevice.Click
         '---------------------------------------------------------------------------------------------------------------
@@ -423,9 +433,11 @@ L0:
         End If
         Exit Function
 
-' Any exception after the connect attempt lands here, and the error sentinel set at the top is
-' returned. The 3-second pause keeps the message readable before the controls are re-enabled.
+' Any exception after the connect attempt lands here, the shell is closed, and the error sentinel
+' set at the top is returned. The 3-second pause keeps the message readable before the controls
+' are re-enabled.
 L0:
+        If Not IsNothing(ssh(1)) Then ssh(1).Close()
         ToolStripStatusLabel1.Text = Item(9) & ComputerIP
         Application.DoEvents()
         Threading.Thread.Sleep(3000)
@@ -476,6 +488,7 @@ L0:
         Exit Function
 
 L0:
+        If Not IsNothing(sftp(1)) Then sftp(1).Close()
         ToolStripStatusLabel1.Text = Item(6) & ComputerIP
         Application.DoEvents()
         Threading.Thread.Sleep(3000)
@@ -975,6 +988,9 @@ L0:
         Dim tmpPositionPW As Integer
         Dim rowPosition As Integer
 
+        ' the placeholder of the language at load time, which SaveConnectionTable leaves out
+        NoLoginText = Item(26)
+
         'open devices.par and get connection data
         Using reader As New IO.StreamReader(Application.StartupPath & "\txtScreenShooter.Devices.par")
             'read device.par 2 lines
@@ -1058,9 +1074,9 @@ L0:
         ' Rows.Count − 2 leaves out the grid's trailing new-row entry. An empty grid has a count
         ' of 1, so nothing is written after the header.
         For i = 0 To (dgvConnectionTable.Rows.Count - 2) Step 1
-            ' " ID:" and " PW:" are always written, even when the cells are empty. Any placeholder
-            ' text from Item(26) in a cell is saved as real data.
-            file1.WriteLine(dgvConnectionTable.Rows.Item(i).Cells("ColumnIP").Value & " ID:" & dgvConnectionTable.Rows.Item(i).Cells("ColumnUser").Value & " PW:" & dgvConnectionTable.Rows.Item(i).Cells("ColumnPassword").Value)
+            ' " ID:" and " PW:" are always written, even when the cells are empty. The placeholder
+            ' text that loading put in a cell is written as empty, and loading puts it back.
+            file1.WriteLine(dgvConnectionTable.Rows.Item(i).Cells("ColumnIP").Value & " ID:" & IIf(dgvConnectionTable.Rows.Item(i).Cells("ColumnUser").Value = NoLoginText, "", dgvConnectionTable.Rows.Item(i).Cells("ColumnUser").Value) & " PW:" & IIf(dgvConnectionTable.Rows.Item(i).Cells("ColumnPassword").Value = NoLoginText, "", dgvConnectionTable.Rows.Item(i).Cells("ColumnPassword").Value))
         Next
 
         file1.Close()
