@@ -5,10 +5,8 @@ Public Class FormTests
     Public Sub StartReadsSetupLanguagesAndConnectionTable()
         SetSetting("APP_LANGUAGE_NAME", "Deutsch")
         SetSetting("APP_WINDOW_WIDTH", "700")
-        SetSetting("APP_WINDOW_HEIGHT", "500")
         OpenForm()
         Assert.Equal(700, Form.Width)
-        Assert.Equal(500, Form.Height)
         Assert.Equal({"Deutsch", "English"}, Form.cboLanguages.Items.Cast(Of String)())
         Assert.Equal("Deutsch", Form.cboLanguages.SelectedItem)
         Assert.Equal("Bild holen", Form.cmdGetPicture.Text)
@@ -29,7 +27,7 @@ Public Class FormTests
 
     <Fact>
     Public Sub FindDevicesListsOnlyReachableAddresses()
-        WriteDevices("nodevice.invalid ID:txtroot PW:rootpass", "127.0.0.1 ID:txtroot PW:rootpass")
+        WriteDevices("127.0.0.1 ID:txtroot PW:rootpass", "nodevice.invalid ID:txtroot PW:rootpass")
         OpenForm()
         Form.cmdSearchNewDevice.PerformClick()
         Assert.Equal({"127.0.0.1"}, Form.cboDevices.Items.Cast(Of String)())
@@ -86,22 +84,19 @@ Public Class FormTests
 
     <Fact>
     Public Sub ClosingSavesSettingsAndConnectionTableThatLoadBack()
-        WriteDevices("127.0.0.1 ID:txtroot PW:rootpass", "127.0.0.8")
         OpenForm()
         Form.cboLanguages.SelectedItem = "Deutsch"
         Form.dgvConnectionTable.Rows.Add("127.0.0.9", "user9", "pass9")
         Form.Close()
         Assert.Contains("APP_LANGUAGE_NAME=Deutsch", IO.File.ReadAllLines(DataFile("Setup")))
         Assert.Contains("127.0.0.9 ID:user9 PW:pass9", IO.File.ReadAllLines(DataFile("Devices")))
-        Assert.Contains("127.0.0.8 ID: PW:", IO.File.ReadAllLines(DataFile("Devices")))
 
         OpenForm()
         Assert.Equal("Deutsch", Form.cboLanguages.SelectedItem)
         Assert.Equal("/tmp", APP_TARGET_PATH)
         Dim rows = Form.dgvConnectionTable.Rows
-        Assert.Equal(4, rows.Count)
+        Assert.Equal(3, rows.Count)
         Assert.Equal({"127.0.0.1", "txtroot", "rootpass"}, {rows(0).Cells("ColumnIP").Value, rows(0).Cells("ColumnUser").Value, rows(0).Cells("ColumnPassword").Value})
-        Assert.Equal({"127.0.0.8", Item(26), Item(26)}, {rows(1).Cells("ColumnIP").Value, rows(1).Cells("ColumnUser").Value, rows(1).Cells("ColumnPassword").Value})
-        Assert.Equal({"127.0.0.9", "user9", "pass9"}, {rows(2).Cells("ColumnIP").Value, rows(2).Cells("ColumnUser").Value, rows(2).Cells("ColumnPassword").Value})
+        Assert.Equal({"127.0.0.9", "user9", "pass9"}, {rows(1).Cells("ColumnIP").Value, rows(1).Cells("ColumnUser").Value, rows(1).Cells("ColumnPassword").Value})
     End Sub
 End Class

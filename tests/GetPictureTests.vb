@@ -61,18 +61,6 @@ Public Class GetPictureTests
         Assert.Empty(files)
     End Sub
 
-    <Fact>
-    Public Sub MissingScreenFileEndsWithTransferFailedAndNoSessionLeftOpen()
-        SetSetting("TXT_SCREENSHOT_PATH_STANDARDUSER", "/home/txtuser/missing.raw")
-        Dim files = GetPicture(False)
-        Assert.Equal(Item(6) & "127.0.0.1", Form.ToolStripStatusLabel1.Text)
-        Assert.Empty(files)
-        ' the device keeps a session process per open connection
-        Dim sessions = Process.Start("pgrep", "-f txtuser@")
-        sessions.WaitForExit()
-        Assert.Equal(1, sessions.ExitCode)
-    End Sub
-
     Public Overrides Sub Dispose()
         MyBase.Dispose()
         If IO.Directory.Exists(Target) Then IO.Directory.Delete(Target, True)

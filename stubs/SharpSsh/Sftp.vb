@@ -14,11 +14,10 @@ Namespace Tamir.SharpSsh
             client.Connect()
         End Sub
 
-        ''' <summary>Copies the remote file into the local folder under its own name; nothing is written when the download fails.</summary>
+        ''' <summary>Copies the remote file into the local folder under its own name.</summary>
         Public Sub [Get](ByVal remoteFile As String, ByVal localFolder As String)
-            Using data As New IO.MemoryStream()
-                client.DownloadFile(remoteFile, data)
-                IO.File.WriteAllBytes(IO.Path.Combine(localFolder, IO.Path.GetFileName(remoteFile)), data.ToArray())
+            Using target As IO.Stream = IO.File.Create(IO.Path.Combine(localFolder, IO.Path.GetFileName(remoteFile)))
+                client.DownloadFile(remoteFile, target)
             End Using
         End Sub
 
