@@ -19,7 +19,7 @@ Public Class LanguagePack
                 tmpstr = Mid(tmpstr, 27, Len(tmpstr) - 30)
                 LanguageGrpName(i) = tmpstr
                 ' Slot 0 holds the count found so far as text, and names start at slot 1.
-                LanguageGrpName(0) = CStr(CInt(i))
+                LanguageGrpName(0) = CStr(i)
                 i = i + 1
             End If
         Next j

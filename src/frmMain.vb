@@ -97,8 +97,6 @@ Public Class frmMain
         'Updated:   06.01.2015
         '---------------------------------------------------------------------------------------------------------------
 
-        Dim LoadComplete
-
         'delete text
         ToolStripStatusLabel1.Text = ""
 
@@ -110,8 +108,6 @@ Public Class frmMain
 
         'refresh all texts on the form 
         LanguageRefesh()
-
-        LoadComplete = True
 
     End Sub
 
@@ -395,10 +391,9 @@ L0:
             Threading.Thread.Sleep(1000)
 
             'Console Mode
-            Dim tmp
             ' Expect waits for the device's login banner, so the command is not sent before the
             ' shell is ready.
-            tmp = ssh(1).Expect("Welcome to FT-txt")
+            ssh(1).Expect("Welcome to FT-txt")
             ssh(1).RedirectToConsole()
 
             'Check user
@@ -408,13 +403,13 @@ L0:
                 Threading.Thread.Sleep(100)
                 ' This waits for the shell prompt to return after the command: "$" for the
                 ' standard user and "#" for root.
-                tmp = ssh(1).Expect("$")
+                ssh(1).Expect("$")
             End If
             If rbtUserRoot.Checked Then
                 'Picture on Display
                 ssh(1).WriteLine(TXT_SCREENSHOT_CMD_ROOT)
                 Threading.Thread.Sleep(100)
-                tmp = ssh(1).Expect("#")
+                ssh(1).Expect("#")
             End If
             Threading.Thread.Sleep(1000)
 
@@ -933,7 +928,7 @@ L0:
         ' An empty result leaves the current output path unchanged.
         If mypath <> "" Then
             txtOutputPath.Text = mypath
-            APP_TARGET_PATH = (mypath)
+            APP_TARGET_PATH = mypath
         End If
     End Sub
 
