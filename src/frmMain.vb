@@ -590,14 +590,14 @@ L0:
         Dim Date1 As Date = Now()
 
         Dim myYear As String = Date1.Year
-        Dim myMonth As String = Format(Date1.Month, "").PadLeft(2, Chr(48))
-        Dim myDay As String = Format(Date1.Day, "").PadLeft(2, Chr(48))
-        Dim myHour As String = Format(Date1.Hour, "").PadLeft(2, Chr(48))
-        Dim myMinute As String = Format(Date1.Minute, "").PadLeft(2, Chr(48))
-        Dim mySecond As String = Format(Date1.Second, "").PadLeft(2, Chr(48))
+        Dim myMonth As String = Format(Date1.Month, "").PadLeft(2, "0")
+        Dim myDay As String = Format(Date1.Day, "").PadLeft(2, "0")
+        Dim myHour As String = Format(Date1.Hour, "").PadLeft(2, "0")
+        Dim myMinute As String = Format(Date1.Minute, "").PadLeft(2, "0")
+        Dim mySecond As String = Format(Date1.Second, "").PadLeft(2, "0")
 
         ' The file name suffix has the form _yyyy.MM.dd_HH.mm.ss, with every part except the year
-        ' padded to two digits by Chr(48). Two conversions within the same second produce the same
+        ' padded to two digits with zeros. Two conversions within the same second produce the same
         ' name.
         convTimeDate = "_" & myYear & "." & myMonth & "." & myDay & "_" & myHour & "." & myMinute & "." & mySecond
 
