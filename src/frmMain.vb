@@ -516,7 +516,7 @@ L0:
         Dim Color As Color
         Dim BeginPicture As Object
 
-        Dim FileReader As Object
+        Dim bmpPixel As Object
         Dim convTimeDate As String
 
         Dim myPicture As Bitmap
@@ -547,10 +547,10 @@ L0:
                 ' The high byte goes first, giving a 16-bit string read as 5 red, 6 green and 5
                 ' blue bits. For example, the bytes 00011111 then 11111000 give
                 ' "1111100000011111", so R=31, G=0 and B=31.
-                FileReader = bmpB & bmpA
-                bmpR = Strings.Left(FileReader, 5).PadLeft(8, "0")
-                bmpG = Mid(FileReader, 6, 6).PadLeft(8, "0")
-                bmpB = Strings.Right(FileReader, 5).PadLeft(8, "0")
+                bmpPixel = bmpB & bmpA
+                bmpR = Strings.Left(bmpPixel, 5).PadLeft(8, "0")
+                bmpG = Mid(bmpPixel, 6, 6).PadLeft(8, "0")
+                bmpB = Strings.Right(bmpPixel, 5).PadLeft(8, "0")
                 bmpR = Convert.ToInt32(bmpR, 2)
                 bmpG = Convert.ToInt32(bmpG, 2)
                 bmpB = Convert.ToInt32(bmpB, 2)
